@@ -1,0 +1,39 @@
+Module ModuleProcces
+
+    Private Declare Auto Function FindWindow Lib "user32.dll" Alias _
+    "FindWindow" (ByVal lpClassName As String, ByVal lpWindowName _
+    As String) As IntPtr
+
+    Private WithEvents BS As New BuildString
+    Sub Main()
+
+    End Sub
+
+    Function IsDorvatraActive() As String
+        If CheckIfProccesIsActive() = True Then
+            Dim lHwnd As Integer
+            Dim Count As Integer = 0
+            Count += System.Diagnostics.Process.GetProcessesByName("Dorvatra").Length
+            ' The window is found by title, which must equal FullTextForm.Text; renaming either
+            ' one stops the signal.
+            lHwnd = FindWindow(vbNullString, "Dorvatra")
+            ' 1024 matches the message FullTextForm.WndProc intercepts.
+            BS.PostString(lHwnd, 1024, 0, "ProccesIsActive")
+            Return "Open an Existing dorvatra"
+        Else
+            Return "Open an new dorvatra"
+        End If
+    End Function
+
+    Private Function CheckIfProccesIsActive() As Boolean
+        ' Process names match without the .exe extension, and the calling process counts too when
+        ' its name matches.
+        Dim pName As String = "Dorvatra"
+        Dim s As Process() = System.Diagnostics.Process.GetProcessesByName(pName)
+        If s.Length >= 1 Then
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+End Module
