@@ -18,7 +18,7 @@ Partial Public Class Capturing
     End Enum
 
     Private m_wCapture As WCaptureXLib.IWCaptureX = New WCaptureXLib.WCaptureXClass
-    Private m_wMonitor As WMonitorXLib.WMonitorXClass = New WMonitorXLib.WMonitorXClass
+    Private WithEvents m_wMonitor As WMonitorXLib.WMonitorXClass = New WMonitorXLib.WMonitorXClass
     Private m_captParams As CAPTURE_PARAMS = New CAPTURE_PARAMS
 
     Private m_nHotkeyCursorId As Int32
@@ -85,7 +85,7 @@ Partial Public Class Capturing
     End Sub
 
 
-    Private Sub m_monitor_WEvent(ByVal hwnd As Integer, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
+    Private Sub m_monitor_WEvent(ByVal hwnd As Integer, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer) Handles m_wMonitor.WEvent
         Dim wResult As WCaptureXLib.WResult
         wResult = PerformCapture(hwnd, x1, y1, x2, y2)
         Dim sLeftContext, sParagraph As String

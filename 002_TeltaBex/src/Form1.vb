@@ -6,13 +6,14 @@ Imports System.Security.Permissions
 Partial Public Class Form1
 
     Private rcCaption As Rectangle
-    Private WithEvents BS As BuildString
+    Private WithEvents BS As New BuildString
 
     Protected Overrides Sub WndProc(ByRef m As Message)
         Const WM_NCHITTEST As Integer = 132
         Const WM_USER As Integer = 1024
         Select Case m.Msg
             Case WM_NCHITTEST
+                rcCaption = New Rectangle(0, 0, Width, Panel1.Top)
                 ApiHitTestHandling.FakeCaptionForCaptionlessWindow(Me, m, rcCaption)
             Case WM_USER
                 BS.ReceiveString(m.LParam)

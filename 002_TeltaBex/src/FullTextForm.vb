@@ -7,10 +7,10 @@ Partial Public Class FullTextForm
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         ' The helper sets m.Result itself, so the base WndProc is skipped here. Calling it
         ' afterwards would overwrite that answer.
-        If (m.Msg = WM_NCHITTEST) Then FakeCaptionForCaptionlessWindow(Me, m, rcCaption) : Exit Sub
+        If (m.Msg = WM_NCHITTEST) Then rcCaption = New Rectangle(0, 0, Width, Panel1.Top) : FakeCaptionForCaptionlessWindow(Me, m, rcCaption) : Exit Sub
         ' 1024 is WM_USER, the same number IsDorvatraActive posts to this window when another
-        ' instance starts. Its LParam goes to BS.BuildString, and base handling is skipped.
-        If (m.Msg = 1024) Then BS.BuildString(m.LParam) : Exit Sub
+        ' instance starts. Its LParam goes to BS.ReceiveString, and base handling is skipped.
+        If (m.Msg = 1024) Then BS.ReceiveString(m.LParam) : Exit Sub
         MyBase.WndProc(m)
     End Sub
 

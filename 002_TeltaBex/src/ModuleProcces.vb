@@ -1,12 +1,12 @@
 Module ModuleProcces
 
     Private Declare Auto Function FindWindow Lib "user32.dll" Alias _
-    "FindWindow" (ByVal lpClassName As String, ByVal lpWindowName _
+    "FindWindow" (<System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal lpClassName As String, ByVal lpWindowName _
     As String) As IntPtr
 
     Private WithEvents BS As New BuildString
     Sub Main()
-
+        If IsDorvatraActive() = "Open an new dorvatra" Then Application.Run(Form1)
     End Sub
 
     Function IsDorvatraActive() As String
@@ -26,11 +26,11 @@ Module ModuleProcces
     End Function
 
     Private Function CheckIfProccesIsActive() As Boolean
-        ' Process names match without the .exe extension, and the calling process counts too when
-        ' its name matches.
+        ' Process names match without the .exe extension, and the calling process counts too, so
+        ' another Dorvatra makes two.
         Dim pName As String = "Dorvatra"
         Dim s As Process() = System.Diagnostics.Process.GetProcessesByName(pName)
-        If s.Length >= 1 Then
+        If s.Length > 1 Then
             Return True
         Else
             Return False
