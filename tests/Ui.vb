@@ -1,0 +1,77 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs every test's window work on one thread with a message loop, as the program has, so that
+''' the default form instances (Form1, Preference …) are the same ones from test to test.
+''' </summary>
+Module Ui
+    Private Host As Control
+
+    Sub Run(ByVal work As Action)
+        If Host Is Nothing Then
+            Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+            Dim ready As New ManualResetEvent(False)
+            Dim loopThread As New Thread(Sub()
+                                             Host = New Control
+                                             Host.Handle.ToString()
+                                             ready.Set()
+                                             Application.Run()
+                                         End Sub)
+            loopThread.IsBackground = True
+            loopThread.SetApartmentState(ApartmentState.STA)
+            loopThread.Start()
+            ready.WaitOne()
+        End If
+        Host.Invoke(work)
+    End Sub
+
+    ''' <summary>
+    ''' Handles the window messages until the condition holds, for at most the given seconds.
+    ''' </summary>
+    Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Double = 5) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        While Not condition() AndAlso Now < until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+        Return condition()
+    End Function
+
+    ''' <summary>
+    ''' Writes Preference.xml where both programs read it, with the given values in PrefrenceHandller's shape.
+    ''' </summary>
+    Function Pref(ByVal name As String) As String
+        Return New TeltaBex.PrefrenceHandller().GetPrefValue(name, name)
+    End Function
+
+    ''' <summary>
+    ''' Clicks the control as the mouse does, through its protected OnMouseClick.
+    ''' </summary>
+    Sub Click(ByVal target As Control)
+        GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
+    End Sub
+
+    ''' <summary>
+    ''' Presses the mouse button (xdotool's number) with the key over the first word of the
+    ''' control, as a user would, and returns what the capture handed on failed with: without a
+    ''' browser engine, Form1.ReciveCapturedDataFromDll finds no page. Nothing when no capture came.
+    ''' </summary>
+    Function PressOn(ByVal target As Control, ByVal button As String, ByVal key As String) As Exception
+        Dim failure As Exception = Nothing
+        Dim handler As ThreadExceptionEventHandler = Sub(sender, e) failure = e.Exception
+        AddHandler Application.ThreadException, handler
+        WaitFor(Function() False, 0.3)
+        Dim p As Point = target.PointToScreen(New Point(4, target.Height \ 2))
+        Dim xdotool As Process = Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " keydown " & key & " sleep 0.2 click " & button & " sleep 0.2 keyup " & key)
+        WaitFor(Function() xdotool.HasExited)
+        WaitFor(Function() failure IsNot Nothing, 1)
+        RemoveHandler Application.ThreadException, handler
+        Return failure
+    End Function
+
+    Sub StorePrefs(Optional ByVal Mouse As String = "Right", Optional ByVal Key As String = "Ctrl", Optional ByVal Hover As String = "No", Optional ByVal Seconds As String = "0", Optional ByVal StartUp As String = "No", Optional ByVal UserId As String = "")
+        File.WriteAllText("Preference.xml", "<Root><Software_Languege>English</Software_Languege><Mouse_Button>" & Mouse & "</Mouse_Button><Keyboard_Button>" & Key & "</Keyboard_Button><By_Mouse_Hover>" & Hover & "</By_Mouse_Hover><Mouse_Hover_Seconds>" & Seconds & "</Mouse_Hover_Seconds><Computer_StartUp>" & StartUp & "</Computer_StartUp><Languege_Pair>en-he</Languege_Pair><FaceBook_UserId>fb1</FaceBook_UserId><Dorvatra_UserId>" & UserId & "</Dorvatra_UserId></Root>")
+    End Sub
+End Module
