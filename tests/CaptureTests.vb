@@ -1,8 +1,4 @@
 Public Class CaptureTests
-    Private Shared Function ReachedForm1(ByVal failure As Exception) As Boolean
-        Return failure IsNot Nothing AndAlso failure.StackTrace.Contains("Form1.ReciveCapturedDataFromDll")
-    End Function
-
     <Fact>
     Public Sub RegisteredUserCapturesTheWordUnderTheConfiguredClick()
         Ui.Run(Sub()
@@ -10,10 +6,10 @@ Public Class CaptureTests
                    TeltaBex.My.Forms.Form1 = Nothing
                    TeltaBex.My.Forms.Form1.Show()
                    TeltaBex.My.Forms.Preference.Show()
-                   Assert.True(ReachedForm1(PressOn(TeltaBex.My.Forms.Preference.Label2, "3", "ctrl")))
+                   Assert.Contains("Form1.ReciveCapturedDataFromDll", PressOn(TeltaBex.My.Forms.Preference.Label2, "3", "ctrl"))
                    ' Another button or no key is not the configured gesture.
-                   Assert.Null(PressOn(TeltaBex.My.Forms.Preference.Label2, "1", "ctrl"))
-                   Assert.Null(PressOn(TeltaBex.My.Forms.Preference.Label2, "3", "shift"))
+                   Assert.Equal("", PressOn(TeltaBex.My.Forms.Preference.Label2, "1", "ctrl"))
+                   Assert.Equal("", PressOn(TeltaBex.My.Forms.Preference.Label2, "3", "shift"))
                End Sub)
     End Sub
 
@@ -25,7 +21,7 @@ Public Class CaptureTests
                    TeltaBex.My.Forms.Form1 = Nothing
                    TeltaBex.My.Forms.Form1.Show()
                    TeltaBex.My.Forms.Preference.Show()
-                   Assert.Null(PressOn(TeltaBex.My.Forms.Preference.Label2, "3", "ctrl"))
+                   Assert.Equal("", PressOn(TeltaBex.My.Forms.Preference.Label2, "3", "ctrl"))
                End Sub)
     End Sub
 

@@ -35,8 +35,8 @@ Public Class PreferenceTests
                    Assert.Equal({"Left", "Shift", "Yes", "4", "Yes", "u1"}, {Pref("Mouse_Button"), Pref("Keyboard_Button"), Pref("By_Mouse_Hover"), Pref("Mouse_Hover_Seconds"), Pref("Computer_StartUp"), Pref("Dorvatra_UserId")})
                    Assert.Equal(AppDomain.CurrentDomain.BaseDirectory & "Dorvatra.exe", Registry.CurrentUser.OpenSubKey(RunKey).GetValue("Dorvatra.exe"))
                    Assert.True(window.PictureBox1.Visible)
-                   Assert.NotNull(PressOn(window.Label2, "1", "shift"))
-                   Assert.Null(PressOn(window.Label2, "3", "ctrl"))
+                   Assert.Contains("Form1.ReciveCapturedDataFromDll", PressOn(window.Label2, "1", "shift"))
+                   Assert.Equal("", PressOn(window.Label2, "3", "ctrl"))
 
                    ' Hover off stores no seconds, whatever the box shows; start-up off removes the Run value.
                    window.CheckBox1.Checked = False

@@ -16,7 +16,7 @@ Public Class TrayTests
                    Assert.True(WaitFor(Function() main.WindowState <> FormWindowState.Minimized))
                    Call New TeltaBex.Capturing().StartCaptureMonitoring()
                    main.CloseToolStripMenuItem.PerformClick()
-                   Assert.Null(PressOn(TeltaBex.My.Forms.Preference.Label2, "3", "ctrl"))
+                   Assert.Equal("", PressOn(TeltaBex.My.Forms.Preference.Label2, "3", "ctrl"))
                End Sub)
     End Sub
 

@@ -55,20 +55,21 @@ Module Ui
 
     ''' <summary>
     ''' Presses the mouse button (xdotool's number) with the key over the first word of the
-    ''' control, as a user would, and returns what the capture handed on failed with: without a
-    ''' browser engine, Form1.ReciveCapturedDataFromDll finds no page. Nothing when no capture came.
+    ''' control, as a user would, and returns what the monitor wrote of the capture's failure:
+    ''' without a browser engine, Form1.ReciveCapturedDataFromDll finds no page. Empty when no
+    ''' capture came.
     ''' </summary>
-    Function PressOn(ByVal target As Control, ByVal button As String, ByVal key As String) As Exception
-        Dim failure As Exception = Nothing
-        Dim handler As ThreadExceptionEventHandler = Sub(sender, e) failure = e.Exception
-        AddHandler Application.ThreadException, handler
+    Function PressOn(ByVal target As Control, ByVal button As String, ByVal key As String) As String
+        Dim failures As New StringWriter
+        Dim errorOutput As TextWriter = Console.Error
+        Console.SetError(failures)
         WaitFor(Function() False, 0.3)
         Dim p As Point = target.PointToScreen(New Point(4, target.Height \ 2))
         Dim xdotool As Process = Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " keydown " & key & " sleep 0.2 click " & button & " sleep 0.2 keyup " & key)
         WaitFor(Function() xdotool.HasExited)
-        WaitFor(Function() failure IsNot Nothing, 1)
-        RemoveHandler Application.ThreadException, handler
-        Return failure
+        WaitFor(Function() failures.ToString <> "", 1)
+        Console.SetError(errorOutput)
+        Return failures.ToString
     End Function
 
     Sub StorePrefs(Optional ByVal Mouse As String = "Right", Optional ByVal Key As String = "Ctrl", Optional ByVal Hover As String = "No", Optional ByVal Seconds As String = "0", Optional ByVal StartUp As String = "No", Optional ByVal UserId As String = "")

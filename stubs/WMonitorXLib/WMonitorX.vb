@@ -102,14 +102,15 @@ Public Class WMonitorXClass
     End Sub
 
     ''' <summary>
-    ''' A handler's exception goes where WinForms sends those of its own events.
+    ''' As with the engine's event, which comes through COM, a handler's exception goes back to the
+    ''' monitor: it writes it to the error output and goes on watching.
     ''' </summary>
     Private Sub Raise(ByVal hwnd As IntPtr)
         Dim p As Point = Control.MousePosition
         Try
             RaiseEvent WEvent(hwnd.ToInt32, p.X, p.Y, p.X, p.Y)
         Catch ex As Exception
-            Application.OnThreadException(ex)
+            Console.Error.WriteLine(ex)
         End Try
     End Sub
 End Class

@@ -3,6 +3,7 @@
    a posted message, and a form's Handle is the client window: the child of the top-level window
    that bears the title. */
 #include <X11/Xlib.h>
+#include <X11/Xatom.h>
 #include <stdint.h>
 #include <string.h>
 
@@ -19,6 +20,22 @@ static int ignore_error(Display *d, XErrorEvent *e)
     return 0;
 }
 
+/* A client leader window only carries a program's session properties (toolkits name it after the
+   program): X's, not a window that Windows would list. */
+static int is_client_leader(Display *d, Window w)
+{
+    Atom type;
+    int format;
+    unsigned long n, left;
+    unsigned char *leader = NULL;
+    int itself = XGetWindowProperty(d, w, XInternAtom(d, "WM_CLIENT_LEADER", False), 0, 1, False,
+                                    XA_WINDOW, &type, &format, &n, &left, &leader) == Success
+                 && n == 1 && *(Window *)leader == w;
+    if (leader)
+        XFree(leader);
+    return itself;
+}
+
 /* Depth first, topmost first, as Windows searches in Z order. */
 static Window find_titled(Display *d, Window w, const char *title)
 {
@@ -26,7 +43,7 @@ static Window find_titled(Display *d, Window w, const char *title)
     unsigned int n;
     char *name;
     if (XFetchName(d, w, &name)) {
-        found = strcmp(name, title) == 0 ? w : 0;
+        found = strcmp(name, title) == 0 && !is_client_leader(d, w) ? w : 0;
         XFree(name);
     }
     if (!found && XQueryTree(d, w, &root, &parent, &children, &n)) {
