@@ -14,6 +14,17 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
+    Public Sub HoverCapturesAfterTheStoredSeconds()
+        Ui.Run(Sub()
+                   StorePrefs(Hover:="Yes", Seconds:="3", UserId:="u1")
+                   Call New TeltaBex.Capturing().RestartCaptureMonitoring()
+                   TeltaBex.My.Forms.Preference.Show()
+                   Assert.Equal("", Gesture(TeltaBex.My.Forms.Preference.Label2, "sleep 0.3"))
+                   Assert.Contains("Form1.ReciveCapturedDataFromDll", Gesture(TeltaBex.My.Forms.Preference.Label2, "sleep 3.5"))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub UnregisteredUserStartsNoCapture()
         Ui.Run(Sub()
                    Call New TeltaBex.Capturing().EndCaptureMonitoring()

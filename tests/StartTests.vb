@@ -20,6 +20,7 @@ Public Class StartTests
                        main.Show()
                        main.WindowState = FormWindowState.Minimized
                        Assert.True(WaitFor(Function() main.WindowState = FormWindowState.Minimized))
+                       WaitFor(Function() False, 0.5)
                        Assert.Equal("Open an new dorvatra", TeltaBex.ModuleProcces.IsDorvatraActive())
                        Dim running As Process = StartDorvatraNamedProcess()
                        Try

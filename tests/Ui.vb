@@ -54,19 +54,26 @@ Module Ui
     End Sub
 
     ''' <summary>
-    ''' Presses the mouse button (xdotool's number) with the key over the first word of the
-    ''' control, as a user would, and returns what the monitor wrote of the capture's failure:
-    ''' without a browser engine, Form1.ReciveCapturedDataFromDll finds no page. Empty when no
-    ''' capture came.
+    ''' Presses the mouse button (xdotool's number) with the key over the first word of the control.
     ''' </summary>
     Function PressOn(ByVal target As Control, ByVal button As String, ByVal key As String) As String
+        Return Gesture(target, "keydown " & key & " sleep 0.2 click " & button & " sleep 0.2 keyup " & key)
+    End Function
+
+    ''' <summary>
+    ''' Moves the mouse onto the first word of the control and goes on with the xdotool action, as
+    ''' a user would; returns what the monitor wrote of the capture's failure: without a browser
+    ''' engine, Form1.ReciveCapturedDataFromDll finds no page. Empty when no capture came.
+    ''' </summary>
+    Function Gesture(ByVal target As Control, ByVal action As String) As String
         Dim failures As New StringWriter
         Dim errorOutput As TextWriter = Console.Error
         Console.SetError(failures)
+        target.FindForm().Activate()
         WaitFor(Function() False, 0.3)
         Dim p As Point = target.PointToScreen(New Point(4, target.Height \ 2))
-        Dim xdotool As Process = Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " keydown " & key & " sleep 0.2 click " & button & " sleep 0.2 keyup " & key)
-        WaitFor(Function() xdotool.HasExited)
+        Dim xdotool As Process = Process.Start("xdotool", "mousemove 0 0 sleep 0.2 mousemove " & p.X & " " & p.Y & " " & action)
+        WaitFor(Function() xdotool.HasExited, 10)
         WaitFor(Function() failures.ToString <> "", 1)
         Console.SetError(errorOutput)
         Return failures.ToString

@@ -20,20 +20,23 @@ static int ignore_error(Display *d, XErrorEvent *e)
     return 0;
 }
 
-/* A client leader window only carries a program's session properties (toolkits name it after the
-   program): X's, not a window that Windows would list. */
-static int is_client_leader(Display *d, Window w)
+/* Windows lists an application's top-level windows by their titles. X also names windows that
+   Windows does not title: a client leader, which only carries a program's session properties (a
+   toolkit names it after the program), and override-redirect popups, such as the window Mono
+   keeps for a notify icon under its text. */
+static int is_titled_on_windows(Display *d, Window w)
 {
+    XWindowAttributes attributes;
     Atom type;
     int format;
     unsigned long n, left;
     unsigned char *leader = NULL;
-    int itself = XGetWindowProperty(d, w, XInternAtom(d, "WM_CLIENT_LEADER", False), 0, 1, False,
-                                    XA_WINDOW, &type, &format, &n, &left, &leader) == Success
-                 && n == 1 && *(Window *)leader == w;
+    int own_leader = XGetWindowProperty(d, w, XInternAtom(d, "WM_CLIENT_LEADER", False), 0, 1, False,
+                                        XA_WINDOW, &type, &format, &n, &left, &leader) == Success
+                     && n == 1 && *(Window *)leader == w;
     if (leader)
         XFree(leader);
-    return itself;
+    return !own_leader && XGetWindowAttributes(d, w, &attributes) && !attributes.override_redirect;
 }
 
 /* Depth first, topmost first, as Windows searches in Z order. */
@@ -43,7 +46,7 @@ static Window find_titled(Display *d, Window w, const char *title)
     unsigned int n;
     char *name;
     if (XFetchName(d, w, &name)) {
-        found = strcmp(name, title) == 0 && !is_client_leader(d, w) ? w : 0;
+        found = strcmp(name, title) == 0 && is_titled_on_windows(d, w) ? w : 0;
         XFree(name);
     }
     if (!found && XQueryTree(d, w, &root, &parent, &children, &n)) {
