@@ -48,12 +48,13 @@ Public Class WCaptureXClass
         Dim window As Control = Control.FromHandle(New IntPtr(input.Hwnd))
         If window Is Nothing Then Return result
         Dim index As Integer = CharIndexAt(window, window.PointToClient(New Point(input.StartX, input.StartY)))
-        Dim words As Text.RegularExpressions.MatchCollection = Text.RegularExpressions.Regex.Matches(window.Text, "\w+")
-        For i As Integer = 0 To words.Count - 1
+        Dim words As Match() = Regex.Matches(window.Text, "\w+").Cast(Of Match).ToArray
+        For i As Integer = 0 To words.Length - 1
             If index >= words(i).Index AndAlso index < words(i).Index + words(i).Length Then
                 result.Text = words(i).Value
-                result.LeftContext = String.Join(" ", words.Cast(Of Text.RegularExpressions.Match).Skip(Math.Max(0, i - input.ContextWordsLeft)).Take(i - Math.Max(0, i - input.ContextWordsLeft)))
-                result.RightContext = String.Join(" ", words.Cast(Of Text.RegularExpressions.Match).Skip(i + 1).Take(input.ContextWordsRight))
+                Dim first As Integer = Math.Max(0, i - input.ContextWordsLeft)
+                result.LeftContext = String.Join(" ", words.Skip(first).Take(i - first))
+                result.RightContext = String.Join(" ", words.Skip(i + 1).Take(input.ContextWordsRight))
                 result.Paragraph = window.Text
             End If
         Next
