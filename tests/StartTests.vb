@@ -4,8 +4,10 @@ Public Class StartTests
     ''' </summary>
     Private Shared Function StartDorvatraNamedProcess() As Process
         Dim program As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "sleep-as-dorvatra")).FullName, "Dorvatra")
-        If Not File.Exists(program) Then File.Copy("/bin/sleep", program)
-        Process.Start("chmod", "+x " & program).WaitForExit()
+        If Not File.Exists(program) Then
+            File.Copy("/bin/sleep", program)
+            Process.Start("chmod", "+x " & program).WaitForExit()
+        End If
         Return Process.Start(program, "60")
     End Function
 

@@ -40,7 +40,7 @@ Module Ui
     End Function
 
     ''' <summary>
-    ''' Writes Preference.xml where both programs read it, with the given values in PrefrenceHandller's shape.
+    ''' The stored value of one preference, as Dorvatra reads it.
     ''' </summary>
     Function Pref(ByVal name As String) As String
         Return New TeltaBex.PrefrenceHandller().GetPrefValue(name, name)
@@ -79,6 +79,9 @@ Module Ui
         Return failures.ToString
     End Function
 
+    ''' <summary>
+    ''' Writes Preference.xml where both programs read it, with the given values in PrefrenceHandller's shape.
+    ''' </summary>
     Sub StorePrefs(Optional ByVal Mouse As String = "Right", Optional ByVal Key As String = "Ctrl", Optional ByVal Hover As String = "No", Optional ByVal Seconds As String = "0", Optional ByVal StartUp As String = "No", Optional ByVal UserId As String = "")
         File.WriteAllText("Preference.xml", "<Root><Software_Languege>English</Software_Languege><Mouse_Button>" & Mouse & "</Mouse_Button><Keyboard_Button>" & Key & "</Keyboard_Button><By_Mouse_Hover>" & Hover & "</By_Mouse_Hover><Mouse_Hover_Seconds>" & Seconds & "</Mouse_Hover_Seconds><Computer_StartUp>" & StartUp & "</Computer_StartUp><Languege_Pair>en-he</Languege_Pair><FaceBook_UserId>fb1</FaceBook_UserId><Dorvatra_UserId>" & UserId & "</Dorvatra_UserId></Root>")
     End Sub

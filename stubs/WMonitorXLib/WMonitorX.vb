@@ -89,10 +89,11 @@ Public Class WMonitorXClass
     End Function
 
     Private Function PressedKeys() As W_KEY
+        Dim modifiers As Keys = Control.ModifierKeys
         Dim keys As W_KEY = If(WinDown, W_KEY.W_KEY_WIN, W_KEY.W_KEY_NONE)
-        If (Control.ModifierKeys And Windows.Forms.Keys.Shift) <> 0 Then keys = keys Or W_KEY.W_KEY_SHIFT
-        If (Control.ModifierKeys And Windows.Forms.Keys.Control) <> 0 Then keys = keys Or W_KEY.W_KEY_CTRL
-        If (Control.ModifierKeys And Windows.Forms.Keys.Alt) <> 0 Then keys = keys Or W_KEY.W_KEY_ALT
+        If (modifiers And Windows.Forms.Keys.Shift) <> 0 Then keys = keys Or W_KEY.W_KEY_SHIFT
+        If (modifiers And Windows.Forms.Keys.Control) <> 0 Then keys = keys Or W_KEY.W_KEY_CTRL
+        If (modifiers And Windows.Forms.Keys.Alt) <> 0 Then keys = keys Or W_KEY.W_KEY_ALT
         Return keys
     End Function
 
