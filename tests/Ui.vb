@@ -47,10 +47,14 @@ Module Ui
     End Function
 
     ''' <summary>
-    ''' Clicks the control as the mouse does, through its protected OnMouseClick.
+    ''' Clicks the middle of the control with the mouse, at its place on the screen: a control that
+    ''' its window cuts off gets no click. Waits out the double-click time, so that a next click is
+    ''' a click of its own.
     ''' </summary>
     Sub Click(ByVal target As Control)
-        GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
+        Dim p As Point = target.PointToScreen(New Point(target.Width \ 2, target.Height \ 2))
+        Dim xdotool As Process = Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " sleep 0.2 click 1 sleep 0.6")
+        WaitFor(Function() xdotool.HasExited, 10)
     End Sub
 
     ''' <summary>

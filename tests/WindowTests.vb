@@ -6,13 +6,14 @@ Public Class WindowTests
     End Property
 
     ''' <summary>
-    ''' The window shown at its normal size, once the window manager has placed it.
+    ''' The window shown at its normal size above the others, once the window manager has placed it.
     ''' </summary>
     Private Shared Function Window(ByVal name As String) As Form
         Dim form As Form = If(name = "Form1", DirectCast(TeltaBex.My.Forms.Form1, Form), TeltaBex.My.Forms.FullTextForm)
         form.Show()
         form.WindowState = FormWindowState.Normal
         WaitFor(Function() form.WindowState = FormWindowState.Normal)
+        form.Activate()
         WaitFor(Function() False, 0.3)
         Return form
     End Function
@@ -24,14 +25,15 @@ Public Class WindowTests
                    form.TopMost = False
                    Dim unpinned As Image = DirectCast(form.Controls("PinBt"), PictureBox).Image
                    Click(form.Controls("PinBt"))
-                   Assert.True(form.TopMost)
+                   Assert.True(WaitFor(Function() form.TopMost))
                    Assert.NotSame(unpinned, DirectCast(form.Controls("PinBt"), PictureBox).Image)
                    Click(form.Controls("PinBt"))
-                   Assert.False(form.TopMost)
+                   Assert.True(WaitFor(Function() Not form.TopMost))
                    Click(form.Controls("MinBt"))
                    Assert.True(WaitFor(Function() form.WindowState = FormWindowState.Minimized))
+                   Window(name)
                    Click(form.Controls("CloseBt"))
-                   Assert.False(form.Visible)
+                   Assert.True(WaitFor(Function() Not form.Visible))
                End Sub)
     End Sub
 
