@@ -52,9 +52,7 @@ Module Ui
     ''' a click of its own.
     ''' </summary>
     Sub Click(ByVal target As Control)
-        Dim p As Point = target.PointToScreen(New Point(target.Width \ 2, target.Height \ 2))
-        Dim xdotool As Process = Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " sleep 0.2 click 1 sleep 0.6")
-        WaitFor(Function() xdotool.HasExited, 10)
+        MouseOn(target, New Point(target.Width \ 2, target.Height \ 2), "sleep 0.2 click 1 sleep 0.6")
     End Sub
 
     ''' <summary>
@@ -73,15 +71,23 @@ Module Ui
         Dim failures As New StringWriter
         Dim errorOutput As TextWriter = Console.Error
         Console.SetError(failures)
-        target.FindForm().Activate()
-        WaitFor(Function() False, 0.3)
-        Dim p As Point = target.PointToScreen(New Point(4, target.Height \ 2))
-        Dim xdotool As Process = Process.Start("xdotool", "mousemove 0 0 sleep 0.2 mousemove " & p.X & " " & p.Y & " " & action)
-        WaitFor(Function() xdotool.HasExited, 10)
+        MouseOn(target, New Point(4, target.Height \ 2), action)
         WaitFor(Function() failures.ToString <> "", 1)
         Console.SetError(errorOutput)
         Return failures.ToString
     End Function
+
+    ''' <summary>
+    ''' Raises the control's window above the others, moves the mouse in from the screen's corner to
+    ''' the point of the control and goes on with the xdotool action.
+    ''' </summary>
+    Private Sub MouseOn(ByVal target As Control, ByVal point As Point, ByVal action As String)
+        target.FindForm().Activate()
+        WaitFor(Function() False, 0.3)
+        Dim p As Point = target.PointToScreen(point)
+        Dim xdotool As Process = Process.Start("xdotool", "mousemove 0 0 sleep 0.2 mousemove " & p.X & " " & p.Y & " " & action)
+        WaitFor(Function() xdotool.HasExited, 10)
+    End Sub
 
     ''' <summary>
     ''' Writes Preference.xml where both programs read it, with the given values in PrefrenceHandller's shape.

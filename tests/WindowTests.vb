@@ -6,14 +6,13 @@ Public Class WindowTests
     End Property
 
     ''' <summary>
-    ''' The window shown at its normal size above the others, once the window manager has placed it.
+    ''' The window shown at its normal size, once the window manager has placed it.
     ''' </summary>
     Private Shared Function Window(ByVal name As String) As Form
         Dim form As Form = If(name = "Form1", DirectCast(TeltaBex.My.Forms.Form1, Form), TeltaBex.My.Forms.FullTextForm)
         form.Show()
         form.WindowState = FormWindowState.Normal
         WaitFor(Function() form.WindowState = FormWindowState.Normal)
-        form.Activate()
         WaitFor(Function() False, 0.3)
         Return form
     End Function
