@@ -45,6 +45,15 @@ Public Class PreferenceTests
                    window.SaveBt.PerformClick()
                    Assert.Equal({"No", "0", "No"}, {Pref("By_Mouse_Hover"), Pref("Mouse_Hover_Seconds"), Pref("Computer_StartUp")})
                    Assert.Null(Registry.CurrentUser.OpenSubKey(RunKey).GetValue("Dorvatra.exe"))
+
+                   ' A stored button that no item matches stays; hover on with no delay chosen takes the first.
+                   StorePrefs("ButtonMask", UserId:="u1")
+                   TeltaBex.My.Forms.Preference = Nothing
+                   window = TeltaBex.My.Forms.Preference
+                   window.Show()
+                   window.CheckBox1.Checked = True
+                   window.SaveBt.PerformClick()
+                   Assert.Equal({"ButtonMask", "Yes", "1"}, {Pref("Mouse_Button"), Pref("By_Mouse_Hover"), Pref("Mouse_Hover_Seconds")})
                End Sub)
     End Sub
 End Class

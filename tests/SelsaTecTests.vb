@@ -17,12 +17,12 @@ Public Class SelsaTecTests
 
     <Theory, MemberData(NameOf(Parts))>
     Public Sub ChangePrefRewritesAllNineWithOneChanged(ByVal part As String)
-        Ui.Run(Sub() StorePrefs("Left", "Shift", "Yes", "5", "Yes", "u1"))
+        Ui.Run(Sub() StorePrefs("Left", "Shift", "Yes", "5", "Yes", "u&amp;1"))
         Dim handler As Object = If(part = "SelsaTec", New SelsaTec.PrefrenceHandller, New TeltaBex.PrefrenceHandller)
         Dim all = Function() String.Join(",", {"Software_Languege", "Mouse_Button", "Keyboard_Button", "By_Mouse_Hover", "Mouse_Hover_Seconds", "Computer_StartUp", "Languege_Pair", "FaceBook_UserId", "Dorvatra_UserId"}.Select(Function(name) handler.GetPrefValue(name, name)))
-        handler.ChangePref("Languege_Pair", "en-fr")
-        Assert.Equal("English,Left,Shift,Yes,5,Yes,en-fr,fb1,u1", all())
+        handler.ChangePref("Languege_Pair", "en&fr")
+        Assert.Equal("English,Left,Shift,Yes,5,Yes,en&fr,fb1,u&1", all())
         handler.ChangePref("Colour", "red")
-        Assert.Equal("English,Left,Shift,Yes,5,Yes,en-fr,fb1,u1", all())
+        Assert.Equal("English,Left,Shift,Yes,5,Yes,en&fr,fb1,u&1", all())
     End Sub
 End Class

@@ -72,11 +72,11 @@ Public Class PrefrenceHandller
 
         'Establish Read Of Xml File 
         While (XmlTextReader_.Read())
-            ' Takes the first node with this name, which is the start tag. ReadInnerXml returns
-            ' its content as markup, with entity references left as written.
+            ' Takes the first node with this name, which is the start tag. ReadString returns
+            ' its text, with characters escaped when writing read back as they were.
             If XmlTextReader_.Name = XmlNodeName Then
                 Dim FileText As String
-                FileText = XmlTextReader_.ReadInnerXml()
+                FileText = XmlTextReader_.ReadString()
                 XmlTextReader_.Close()
                 Return FileText
             End If

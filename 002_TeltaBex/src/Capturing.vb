@@ -1,6 +1,7 @@
 Imports System.Runtime.InteropServices
 
 Partial Public Class Capturing
+    Inherits System.Windows.Forms.NativeWindow
 
     ''' <summary>
     ''' Each value is a separate bit, so several capture modes can be combined with Or and tested
@@ -48,13 +49,13 @@ Partial Public Class Capturing
         Return value And &HFFFFL
     End Function
     Function HighWord(ByVal value As Integer) As Integer
-        Return value / &H10000
+        Return value \ &H10000
     End Function
     Function LowByte(ByVal value As Integer) As Integer
         Return value And &HFFL
     End Function
     Function HighByte(ByVal value As Integer) As Integer
-        Return value / &H100
+        Return value \ &H100
     End Function
 
 
@@ -154,7 +155,7 @@ Partial Public Class Capturing
         End If
     End Sub
 
-    Protected Sub WndProc(ByRef m As System.Windows.Forms.Message)
+    Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         Dim wCapture As WCaptureXLib.IWCaptureX = New WCaptureXLib.WCaptureXClass
         Dim x, y, p As Integer
 
@@ -165,11 +166,11 @@ Partial Public Class Capturing
             ' equal, only the first matching Case runs.
             Select Case wp.ToInt32
                 Case Me.m_nHotkeyCaretId
-                    wCapture.GetCursorInfo(x, y, p)
+                    wCapture.GetCaretInfo(x, y, p)
                     m_monitor_WEvent(x, y, p, y, p)
 
                 Case Me.m_nHotkeyCursorId
-                    wCapture.GetCaretInfo(x, y, p)
+                    wCapture.GetCursorInfo(x, y, p)
                     m_monitor_WEvent(x, y, p, y, p)
 
                 Case Me.m_nHotkeySelectedTextId
@@ -177,15 +178,17 @@ Partial Public Class Capturing
                     m_monitor_WEvent(x, y, p, y, p)
             End Select
         Else
-            WndProc(m)
+            MyBase.WndProc(m)
         End If
     End Sub
 
 
     Public Function StartCaptureMonitoring() As Boolean
-        ' Exceptions from StartMonitoring do not reach the caller of this function.
+        ' Exceptions from StartMonitoring do not reach the caller of this function, which gets
+        ' False instead.
         Try
             StartMonitoring()
+            Return True
         Catch ex As Exception
 
         End Try

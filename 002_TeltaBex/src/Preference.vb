@@ -202,10 +202,11 @@ Public Class Preference
     Private Sub SaveBt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveBt.Click
 
         'Mouse options
-        PrefHandller.ChangePref("Mouse_Button", CmbMouse.SelectedItem.ToString)
+        ' A box that shows no item, as when the stored value matches none, keeps the stored value.
+        If CmbMouse.SelectedItem IsNot Nothing Then PrefHandller.ChangePref("Mouse_Button", CmbMouse.SelectedItem.ToString)
         ' The item text itself is stored, and Preference_Shown matches it back with FindString, so
         ' renaming combo items breaks restoring older saved values.
-        PrefHandller.ChangePref("Keyboard_Button", CmbKeyBoardButton.SelectedItem.ToString)
+        If CmbKeyBoardButton.SelectedItem IsNot Nothing Then PrefHandller.ChangePref("Keyboard_Button", CmbKeyBoardButton.SelectedItem.ToString)
         If Not CheckBox1.Checked Then
             PrefHandller.ChangePref("By_Mouse_Hover", "No")
             ' When hover is off, the seconds value is always stored as "0", whatever the combo
@@ -213,7 +214,8 @@ Public Class Preference
             PrefHandller.ChangePref("Mouse_Hover_Seconds", "0")
         Else
             PrefHandller.ChangePref("By_Mouse_Hover", "Yes")
-            ' A selected item is needed here, because ToString is called on SelectedItem.
+            ' With no delay chosen, the first item is taken, the one unchecking resets the box to.
+            If ComboBox1.SelectedIndex = -1 Then ComboBox1.SelectedIndex = 0
             Dim ComboBoxString As String = ComboBox1.SelectedItem.ToString
             PrefHandller.ChangePref("Mouse_Hover_Seconds", ComboBoxString)
         End If

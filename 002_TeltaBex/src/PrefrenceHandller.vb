@@ -78,7 +78,7 @@ Public Class PrefrenceHandller
 
         'write to file
         WriteSoftwarePrefrenceFile(SoftwareLanguege, MouseButton, KeyboardButton, ByMouseHover, MouseHoverSeconds, ComputerStartUp, LanguegePair, FaceBookUserId, DorvatraUserId)
-
+        Return True
 
     End Function
 
@@ -125,25 +125,27 @@ Public Class PrefrenceHandller
     ''' </summary>
     Public Function GetPrefValue(ByVal XmlValue, ByVal XmlNodeName) As String
 
-        Dim reader As XmlTextReader = New XmlTextReader("Preference.xml")
-        ' No external DTD or entity is fetched while reading.
-        reader.XmlResolver = Nothing
+        ' Using closes the file also when Read throws on a malformed file.
+        Using reader As XmlTextReader = New XmlTextReader("Preference.xml")
+            ' No external DTD or entity is fetched while reading.
+            reader.XmlResolver = Nothing
 
-        ' If the file does not exist, Read throws rather than returning "".
-        While reader.Read()
-            If (reader.Name = XmlNodeName) Then
+            ' If the file does not exist, Read throws rather than returning "".
+            While reader.Read()
+                If (reader.Name = XmlNodeName) Then
 
-                ' This returns inner markup, so characters escaped when writing stay escaped, as
-                ' in "&amp;".
-                Dim doc As String = reader.ReadInnerXml()
-                reader.Close()
-                Return doc
+                    ' This returns the text, so characters escaped when writing come back as they
+                    ' were, as "&" for "&amp;".
+                    Dim doc As String = reader.ReadString()
+                    reader.Close()
+                    Return doc
 
-            End If
-        End While
+                End If
+            End While
 
-        reader.Close()
-        Return ""
+            reader.Close()
+            Return ""
+        End Using
 
     End Function
 
