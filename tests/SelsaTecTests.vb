@@ -1,8 +1,8 @@
 Public Class SelsaTecTests
     <Fact>
     Public Sub StartReadsTheStoredIdForTheRemovalPage()
-        Ui.Run(Sub() StorePrefs(UserId:="u7"))
-        Assert.Equal("u7", SelsaTec.Module1.GetPrefValue("Selected_DorvatraUserId", "Dorvatra_UserId"))
+        Ui.Run(Sub() StorePrefs(UserId:="u&amp;7"))
+        Assert.Equal("u&7", SelsaTec.Module1.GetPrefValue("Selected_DorvatraUserId", "Dorvatra_UserId"))
         ' Mono can't hand a web address to a browser: Main gets as far as opening the page.
         Assert.Throws(Of ComponentModel.Win32Exception)(Sub() SelsaTec.Module1.Main())
         File.WriteAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Preference.xml"), "<Root><Mouse_Button>Left</Mouse_Button></Root>")

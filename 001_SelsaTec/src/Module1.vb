@@ -20,7 +20,7 @@ Module Module1
         While (XmlTextReader_.Read())
             If XmlTextReader_.Name = XmlNodeName Then
                 Dim FileText As String
-                FileText = XmlTextReader_.ReadInnerXml()
+                FileText = XmlTextReader_.ReadString()
                 XmlTextReader_.Close()
                 Return FileText
             End If
