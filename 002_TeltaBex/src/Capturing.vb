@@ -86,7 +86,7 @@ Partial Public Class Capturing
     End Sub
 
 
-    Private Sub m_monitor_WEvent(ByVal hwnd As Integer, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer) Handles m_wMonitor.WEvent
+    Private Sub m_wMonitor_WEvent(ByVal hwnd As Integer, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer) Handles m_wMonitor.WEvent
         Dim wResult As WCaptureXLib.WResult
         wResult = PerformCapture(hwnd, x1, y1, x2, y2)
         Dim sLeftContext, sParagraph As String
@@ -157,25 +157,23 @@ Partial Public Class Capturing
 
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         Dim wCapture As WCaptureXLib.IWCaptureX = New WCaptureXLib.WCaptureXClass
-        Dim x, y, p As Integer
+        Dim hwnd, x, y As Integer
 
         If m.Msg = WM_HOTKEY Then
-            Dim wp As System.IntPtr
-            wp = m.WParam
             ' WParam carries the id that was registered for the hotkey. If two stored ids are
             ' equal, only the first matching Case runs.
-            Select Case wp.ToInt32
+            Select Case m.WParam.ToInt32
                 Case Me.m_nHotkeyCaretId
-                    wCapture.GetCaretInfo(x, y, p)
-                    m_monitor_WEvent(x, y, p, y, p)
+                    wCapture.GetCaretInfo(hwnd, x, y)
+                    m_wMonitor_WEvent(hwnd, x, y, x, y)
 
                 Case Me.m_nHotkeyCursorId
-                    wCapture.GetCursorInfo(x, y, p)
-                    m_monitor_WEvent(x, y, p, y, p)
+                    wCapture.GetCursorInfo(hwnd, x, y)
+                    m_wMonitor_WEvent(hwnd, x, y, x, y)
 
                 Case Me.m_nHotkeySelectedTextId
-                    wCapture.GetCaretInfo(x, y, p)
-                    m_monitor_WEvent(x, y, p, y, p)
+                    wCapture.GetCaretInfo(hwnd, x, y)
+                    m_wMonitor_WEvent(hwnd, x, y, x, y)
             End Select
         Else
             MyBase.WndProc(m)
