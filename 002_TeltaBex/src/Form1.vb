@@ -153,7 +153,7 @@ Partial Public Class Form1
                 Me.WebBrowser1.ObjectForScripting = Me
                 Dim Monitor As New Capturing
 
-                Dim Res As Boolean = Monitor.StartCaptureMonitoring()
+                Monitor.StartCaptureMonitoring()
 
             Else
                 Me.WebBrowser1.ObjectForScripting = Me
@@ -167,7 +167,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub SB_StringOK(ByVal Result As String) Handles BS.StringOK
+    Private Sub BS_StringOK(ByVal Result As String) Handles BS.StringOK
 
         If Result = "ProccesIsActive" Then
             If Me.WindowState = FormWindowState.Minimized Then
@@ -185,8 +185,7 @@ Partial Public Class Form1
     Private Function GetUserId() As String
 
         Dim Pref As New PrefrenceHandller
-        Dim UserId As String = Pref.GetPrefValue("Dorvatra_UserId", "Dorvatra_UserId")
-        Return UserId
+        Return Pref.GetPrefValue("Dorvatra_UserId", "Dorvatra_UserId")
 
     End Function
 
@@ -195,7 +194,7 @@ Partial Public Class Form1
 
         Dim Pref As New PrefrenceHandller
         Dim UserId As String = Pref.GetPrefValue("Dorvatra_UserId", "Dorvatra_UserId")
-        If UserId.ToLower = "" Then
+        If UserId = "" Then
             Return False
         Else
             Return True
@@ -228,7 +227,7 @@ Partial Public Class Form1
     Public Sub RegisterUser(ByVal DorvatraUserId)
 
         Dim Pref As New PrefrenceHandller
-        Dim err As String = Pref.ChangePref("Dorvatra_UserId", DorvatraUserId)
+        Pref.ChangePref("Dorvatra_UserId", DorvatraUserId)
 
     End Sub
 
@@ -303,7 +302,7 @@ Partial Public Class Form1
     Private Sub ChangeDpiSettings()
 
         Dim Graphic As System.Drawing.Graphics = Me.CreateGraphics
-        If Graphic.DpiX > "96" And Graphic.DpiY > "96" Then
+        If Graphic.DpiX > 96 And Graphic.DpiY > 96 Then
             'Resize the form
             Me.MinBt.Location = New Point(330, 2)
             Me.HelpBt.Location = New Point(359, 2)
@@ -366,8 +365,7 @@ Partial Public Class Form1
 
     Private Sub WebBrowser1_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
 
-        Dim UserId As String = ""
-        UserId = GetUserId()
+        Dim UserId As String = GetUserId()
 
         If UserId <> "" Then
             Dim UserIdTxt As HtmlElement = Me.WebBrowser1.Document.GetElementById("TxtUserId")
@@ -376,7 +374,7 @@ Partial Public Class Form1
             Me.WebBrowser1.ObjectForScripting = Me
 
             Dim Monitor As New Capturing
-            Dim Res As Boolean = Monitor.StartCaptureMonitoring() 'This procedure starts the capture dll , only after the user has registred!
+            Monitor.StartCaptureMonitoring() 'This procedure starts the capture dll , only after the user has registred!
 
         Else
             If Me.WebBrowser1.Url.ToString = "http://client.dorvatra.example/Default.aspx" Then

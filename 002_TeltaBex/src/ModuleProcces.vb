@@ -12,8 +12,6 @@ Module ModuleProcces
     Function IsDorvatraActive() As String
         If CheckIfProccesIsActive() = True Then
             Dim lHwnd As Integer
-            Dim Count As Integer = 0
-            Count += System.Diagnostics.Process.GetProcessesByName("Dorvatra").Length
             ' The window is found by title, which must equal FullTextForm.Text; renaming either
             ' one stops the signal.
             lHwnd = FindWindow(vbNullString, "Dorvatra")
