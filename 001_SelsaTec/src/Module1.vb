@@ -5,7 +5,6 @@ Imports System.Reflection
 Module Module1
 
     Public Sub Main()
-        Dim PreHandller As New PrefrenceHandller
         ' The id comes from Preference.xml beside the executable. If the file has no
         ' Dorvatra_UserId node, the id is empty and the page opens with an empty DorvatraId.
         Dim user_id As String = GetPrefValue("Selected_DorvatraUserId", "Dorvatra_UserId")
@@ -13,19 +12,19 @@ Module Module1
     End Sub
 
     Function GetPrefValue(ByVal XmlValue, ByVal XmlNodeName) As String
-        Dim XmlTextReader_ = New XmlTextReader(AppDomain.CurrentDomain.BaseDirectory() & "/Preference.xml")
-        XmlTextReader_.XmlResolver = Nothing
+        Dim reader = New XmlTextReader(AppDomain.CurrentDomain.BaseDirectory() & "/Preference.xml")
+        reader.XmlResolver = Nothing
 
         'Establish Read Of Xml File 
-        While (XmlTextReader_.Read())
-            If XmlTextReader_.Name = XmlNodeName Then
+        While (reader.Read())
+            If reader.Name = XmlNodeName Then
                 Dim FileText As String
-                FileText = XmlTextReader_.ReadString()
-                XmlTextReader_.Close()
+                FileText = reader.ReadString()
+                reader.Close()
                 Return FileText
             End If
         End While
-        XmlTextReader_.Close()
+        reader.Close()
         Return ""
     End Function
 End Module

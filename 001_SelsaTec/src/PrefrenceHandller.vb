@@ -45,43 +45,43 @@ Public Class PrefrenceHandller
 
     Function WriteSoftwarePrefrenceFile(ByVal SelectedLang, ByVal MouseButton, ByVal KeyboardButton, ByVal ByMouseHover, ByVal MouseHoverSeconds, ByVal ComputerStartUp, ByVal LanguegePair, ByVal FaceBookUserId, ByVal DorvatraUserId)
         ' With Nothing as encoding, the file is written as UTF-8 without an encoding declaration.
-        Dim XmlTextWriter = New XmlTextWriter(AppDomain.CurrentDomain.BaseDirectory() & "/Preference.xml", Nothing)
-        XmlTextWriter.WriteStartDocument()
-        XmlTextWriter.WriteComment("Comments: Do Not change this file,changing this file will result in software failure")
-        XmlTextWriter.WriteStartElement("Root")
-        XmlTextWriter.WriteElementString("Software_Languege", SelectedLang)
-        XmlTextWriter.WriteElementString("Mouse_Button", MouseButton)
-        XmlTextWriter.WriteElementString("Keyboard_Button", KeyboardButton)
-        XmlTextWriter.WriteElementString("By_Mouse_Hover", ByMouseHover.ToString)
-        XmlTextWriter.WriteElementString("Mouse_Hover_Seconds", MouseHoverSeconds.ToString)
-        XmlTextWriter.WriteElementString("Computer_StartUp", ComputerStartUp.ToString)
-        XmlTextWriter.WriteElementString("Languege_Pair", LanguegePair.ToString)
-        XmlTextWriter.WriteElementString("FaceBook_UserId", FaceBookUserId.ToString)
-        XmlTextWriter.WriteElementString("Dorvatra_UserId", DorvatraUserId.ToString)
+        Dim writer As New XmlTextWriter(AppDomain.CurrentDomain.BaseDirectory() & "/Preference.xml", Nothing)
+        writer.WriteStartDocument()
+        writer.WriteComment("Comments: Do Not change this file,changing this file will result in software failure")
+        writer.WriteStartElement("Root")
+        writer.WriteElementString("Software_Languege", SelectedLang)
+        writer.WriteElementString("Mouse_Button", MouseButton)
+        writer.WriteElementString("Keyboard_Button", KeyboardButton)
+        writer.WriteElementString("By_Mouse_Hover", ByMouseHover.ToString)
+        writer.WriteElementString("Mouse_Hover_Seconds", MouseHoverSeconds.ToString)
+        writer.WriteElementString("Computer_StartUp", ComputerStartUp.ToString)
+        writer.WriteElementString("Languege_Pair", LanguegePair.ToString)
+        writer.WriteElementString("FaceBook_UserId", FaceBookUserId.ToString)
+        writer.WriteElementString("Dorvatra_UserId", DorvatraUserId.ToString)
 
-        XmlTextWriter.WriteEndElement()
-        XmlTextWriter.WriteEndDocument()
-        XmlTextWriter.Close()
+        writer.WriteEndElement()
+        writer.WriteEndDocument()
+        writer.Close()
         GetPrefValue("Selected_Lng", "Software_Languege")
     End Function
 
     Function GetPrefValue(ByVal XmlValue, ByVal XmlNodeName) As String
-        Dim XmlTextReader_ = New XmlTextReader(AppDomain.CurrentDomain.BaseDirectory() & "/Preference.xml")
+        Dim reader = New XmlTextReader(AppDomain.CurrentDomain.BaseDirectory() & "/Preference.xml")
         ' With no resolver, external DTDs or entities named in the file are not fetched.
-        XmlTextReader_.XmlResolver = Nothing
+        reader.XmlResolver = Nothing
 
         'Establish Read Of Xml File 
-        While (XmlTextReader_.Read())
+        While (reader.Read())
             ' Takes the first node with this name, which is the start tag. ReadString returns
             ' its text, with characters escaped when writing read back as they were.
-            If XmlTextReader_.Name = XmlNodeName Then
+            If reader.Name = XmlNodeName Then
                 Dim FileText As String
-                FileText = XmlTextReader_.ReadString()
-                XmlTextReader_.Close()
+                FileText = reader.ReadString()
+                reader.Close()
                 Return FileText
             End If
         End While
-        XmlTextReader_.Close()
+        reader.Close()
         ' A missing node gives an empty string, which ChangePref writes back as an empty element.
         Return ""
     End Function

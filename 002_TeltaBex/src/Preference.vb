@@ -216,8 +216,7 @@ Public Class Preference
             PrefHandller.ChangePref("By_Mouse_Hover", "Yes")
             ' With no delay chosen, the first item is taken, the one unchecking resets the box to.
             If ComboBox1.SelectedIndex = -1 Then ComboBox1.SelectedIndex = 0
-            Dim ComboBoxString As String = ComboBox1.SelectedItem.ToString
-            PrefHandller.ChangePref("Mouse_Hover_Seconds", ComboBoxString)
+            PrefHandller.ChangePref("Mouse_Hover_Seconds", ComboBox1.SelectedItem.ToString)
         End If
 
         'Sofware start up options
@@ -237,9 +236,9 @@ Public Class Preference
         PictureBox1.Visible = True
 
         'Reset all the capture monitoring options
-        Dim IcaptureObj As New Capturing
+        Dim Monitor As New Capturing
         ' This is kept last so the restart comes after every preference above has been stored.
-        IcaptureObj.RestartCaptureMonitoring()
+        Monitor.RestartCaptureMonitoring()
 
     End Sub
 

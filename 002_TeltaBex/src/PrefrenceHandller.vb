@@ -136,9 +136,9 @@ Public Class PrefrenceHandller
 
                     ' This returns the text, so characters escaped when writing come back as they
                     ' were, as "&" for "&amp;".
-                    Dim doc As String = reader.ReadString()
+                    Dim FileText As String = reader.ReadString()
                     reader.Close()
-                    Return doc
+                    Return FileText
 
                 End If
             End While
