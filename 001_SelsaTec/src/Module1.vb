@@ -12,19 +12,6 @@ Module Module1
     End Sub
 
     Function GetPrefValue(ByVal XmlValue, ByVal XmlNodeName) As String
-        Dim reader = New XmlTextReader(AppDomain.CurrentDomain.BaseDirectory() & "/Preference.xml")
-        reader.XmlResolver = Nothing
-
-        'Establish Read Of Xml File 
-        While (reader.Read())
-            If reader.Name = XmlNodeName Then
-                Dim FileText As String
-                FileText = reader.ReadString()
-                reader.Close()
-                Return FileText
-            End If
-        End While
-        reader.Close()
-        Return ""
+        Return New PrefrenceHandller().GetPrefValue(XmlValue, XmlNodeName)
     End Function
 End Module
