@@ -136,14 +136,11 @@ Public Class PrefrenceHandller
 
                     ' This returns the text, so characters escaped when writing come back as they
                     ' were, as "&" for "&amp;".
-                    Dim FileText As String = reader.ReadString()
-                    reader.Close()
-                    Return FileText
+                    Return reader.ReadString()
 
                 End If
             End While
 
-            reader.Close()
             Return ""
         End Using
 
